@@ -103,6 +103,9 @@ Public Class frmMain
                                 ' the level below it, so skipping can only go this many levels
                                 ' deep; a failure past the last level reaches the final handler
                                 ' and ends the batch.
+                                Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
+                                fsLogFile.WriteLine(i & " " & exp.Message)
+                                fsLogFile.Close()
                                 If i = iTotal Then
 
                                 Else
@@ -113,12 +116,12 @@ Public Class frmMain
 
                                     Next
                                 End If
-                                Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
-                                fsLogFile.WriteLine(i & " " & exp.Message)
-                                fsLogFile.Close()
                             End Try
 
                         Catch exp As Exception
+                            Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
+                            fsLogFile.WriteLine(i & " " & exp.Message)
+                            fsLogFile.Close()
                             If i = iTotal Then
 
                             Else
@@ -129,11 +132,11 @@ Public Class frmMain
 
                                 Next
                             End If
-                            Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
-                            fsLogFile.WriteLine(i & " " & exp.Message)
-                            fsLogFile.Close()
                         End Try
                     Catch exp As Exception
+                        Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
+                        fsLogFile.WriteLine(i & " " & exp.Message)
+                        fsLogFile.Close()
                         If i = iTotal Then
 
                         Else
@@ -144,9 +147,6 @@ Public Class frmMain
 
                             Next
                         End If
-                        Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
-                        fsLogFile.WriteLine(i & " " & exp.Message)
-                        fsLogFile.Close()
                     End Try
 
 

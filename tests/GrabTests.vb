@@ -103,6 +103,17 @@ Public Class GrabTests
     End Sub
 
     <Fact>
+    Public Sub GrabLogsTheIndexOfTheLineThatFailed()
+        served("c.txt") = "gamma"
+        Fill({"one.txt", "two.txt", "three.txt"}, {baseUrl & "missing1", baseUrl & "missing2", baseUrl & "c.txt"})
+        Press("btnGrab")
+        Assert.Equal("gamma", File.ReadAllText("three.txt"))
+        Dim line = Assert.Single(File.ReadAllLines("error_log.txt"))
+        Assert.StartsWith("1 ", line)
+        Assert.Contains("(404)", line)
+    End Sub
+
+    <Fact>
     Public Sub GrabWithAnEmptyListDoesNothing()
         served("a.txt") = "alpha"
         Fill({}, {baseUrl & "a.txt"})
