@@ -96,6 +96,16 @@ Public Class frmMain
                                     Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
                                     fsLogFile.WriteLine(i & " " & exp.Message)
                                     fsLogFile.Close()
+                                    If i = iTotal Then
+
+                                    Else
+                                        i = i + 1
+                                        For i = i To iTotal
+                                            lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                            oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
+
+                                        Next
+                                    End If
                                 End Try
 
                             Catch exp As Exception

@@ -132,13 +132,14 @@ Public Class GrabTests
     End Sub
 
     <Fact>
-    Public Sub GrabStopsAtTheFirstLineWithNoNameAndAppendsToTheLog()
+    Public Sub GrabSkipsALineWithNoUrlAndAppendsToTheLog()
         File.WriteAllText("error_log.txt", "earlier" & Environment.NewLine)
         served("a.txt") = "alpha"
         served("b.txt") = "beta"
-        Fill({"one.txt"}, {baseUrl & "a.txt", baseUrl & "b.txt", baseUrl & "a.txt"})
+        Fill({"one.txt", "two.txt", "three.txt"}, {baseUrl & "a.txt", "", baseUrl & "b.txt"})
         Press("btnGrab")
         Assert.Equal("alpha", File.ReadAllText("one.txt"))
+        Assert.Equal("beta", File.ReadAllText("three.txt"))
         Dim log = File.ReadAllLines("error_log.txt")
         Assert.Equal(2, log.Length)
         Assert.Equal("earlier", log(0))
