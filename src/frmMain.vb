@@ -80,6 +80,9 @@ Public Class frmMain
                                 Catch exp As Net.WebException
                                     ' i still holds the index that failed, so the batch resumes at
                                     ' the next line and the failed one is skipped.
+                                    Dim fsLogFile As New System.IO.StreamWriter("error_log.txt", True)
+                                    fsLogFile.WriteLine(i & " " & exp.Message)
+                                    fsLogFile.Close()
                                     If i = iTotal Then
 
                                     Else

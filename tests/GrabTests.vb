@@ -108,9 +108,10 @@ Public Class GrabTests
         Fill({"one.txt", "two.txt", "three.txt"}, {baseUrl & "missing1", baseUrl & "missing2", baseUrl & "c.txt"})
         Press("btnGrab")
         Assert.Equal("gamma", File.ReadAllText("three.txt"))
-        Dim line = Assert.Single(File.ReadAllLines("error_log.txt"))
-        Assert.StartsWith("1 ", line)
-        Assert.Contains("(404)", line)
+        Dim log = File.ReadAllLines("error_log.txt")
+        Assert.Equal(2, log.Length)
+        Assert.StartsWith("1 ", log(1))
+        Assert.Contains("(404)", log(1))
     End Sub
 
     <Fact>
