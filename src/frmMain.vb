@@ -72,6 +72,7 @@ Public Class frmMain
                                         ' lines as the URL list.
                                         For i = 0 To iTotal
                                             lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                            lblStatus.Refresh()
                                             oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
                                         Next
 
@@ -89,6 +90,7 @@ Public Class frmMain
                                         i = i + 1
                                         For i = i To iTotal
                                             lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                            lblStatus.Refresh()
                                             oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
 
                                         Next
@@ -105,6 +107,7 @@ Public Class frmMain
                                         i = i + 1
                                         For i = i To iTotal
                                             lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                            lblStatus.Refresh()
                                             oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
 
                                         Next
@@ -125,6 +128,7 @@ Public Class frmMain
                                     i = i + 1
                                     For i = i To iTotal
                                         lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                        lblStatus.Refresh()
                                         oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
 
                                     Next
@@ -141,6 +145,7 @@ Public Class frmMain
                                 i = i + 1
                                 For i = i To iTotal
                                     lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                    lblStatus.Refresh()
                                     oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
 
                                 Next
@@ -156,6 +161,7 @@ Public Class frmMain
                             i = i + 1
                             For i = i To iTotal
                                 lblStatus.Text = "Downloading " & txtNameList.Lines.GetValue(i) & " from " & txtUrlList.Lines.GetValue(i)
+                                lblStatus.Refresh()
                                 oWeb.DownloadFile(txtUrlList.Lines.GetValue(i), txtNameList.Lines.GetValue(i))
 
                             Next
